@@ -91,8 +91,9 @@ Public Class AllRegWord
 
     Private Sub AllRegWord_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LboxGrid1.Clear()
+        DataCnt = 0
         ' Load is run again by F5, delete and import. The columns must be added only once, while
-        ' the rows are cleared every time.
+        ' the rows and their count are cleared every time.
         If showFlag = 0 Then
             CallColumn()
             showFlag = 1
