@@ -115,7 +115,9 @@ Public Class AllRegWord
 
     Private Sub LboxGrid1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles LboxGrid1.CellClick
         '先頭行のチェックボックスをクリックできるようにする
-        Dim rowNO As Integer = Me.LboxGrid1.CurrentCell.RowIndex
+        Dim rowNO As Integer = e.RowIndex
+        ' A click on a column header gives -1: there is no row to tick.
+        If rowNO < 0 Then Exit Sub
         ' A Boolean converted to Integer gives -1 for True and 0 for False. An unset cell gives 0,
         ' so a click flips the tick either way.
         Dim Rec As Integer = CType(LboxGrid1.Item(0, rowNO).Value, Integer)
@@ -226,8 +228,8 @@ Public Class AllRegWord
             Dim smdp(2) As String
 
             Try
-                ' Lines must end with CRLF. A file using LF alone arrives as one record.
-                line = Split(instr, vbNewLine)
+                ' Lines may end with CRLF or with LF alone.
+                line = Split(instr.Replace(vbCrLf, vbLf), vbLf)
                 Dim ArrayMax As Integer = line.Length 'レコード数を格納
 
                 '2次元配列の定義
@@ -236,6 +238,8 @@ Public Class AllRegWord
                 For Each str In line
                     ' タブ区切りで配列に格納
                     smdp = Split(str.ToString, vbTab)
+                    ' Only the first three fields are read; any after them are left out.
+                    ReDim Preserve smdp(2)
                     For Each Data As String In smdp
                         TabData(i, x) = smdp(x)
                         x += 1
@@ -272,7 +276,8 @@ Public Class AllRegWord
                 MessageBox.Show("インポートが完了しました。")
                 AllRegWord_Load(sender, e)
             Catch ex As Exception
-
+                MessageBox.Show("インポートを中止しました。" + vbNewLine + ex.Message)
+                AllRegWord_Load(sender, e)
             End Try
 
 

@@ -95,11 +95,15 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Tick_AClickToggles_AndSelectAllTicksEveryRow()
+    Public Sub Tick_AClickTogglesItsRowButNotAHeader_AndSelectAllTicksEveryRow()
         Register("かお", "(^_^)", "顔")
         Register("やま", "山", "名詞")
         Dim list As AllRegWord = OpenList()
         ClickRow(list, 1)
+        Assert.Equal(True, list.LboxGrid1(0, 1).Value)
+        ' Windows' grid raises CellClick with row -1 for a column header; Mono's grid raises none.
+        GetType(AllRegWord).GetMethod("LboxGrid1_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(list, {list.LboxGrid1, New DataGridViewCellEventArgs(1, -1)})
         Assert.Equal(True, list.LboxGrid1(0, 1).Value)
         ClickRow(list, 1)
         Assert.Equal(False, list.LboxGrid1(0, 1).Value)
