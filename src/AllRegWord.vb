@@ -46,8 +46,7 @@ Public Class AllRegWord
         Dim ime As clsIme = New clsIme
         sHins = ""
 
-        ' The UInteger style goes through its decimal string to become a Long.
-        ime.Getstyle(Form1.hKL, CLng(dwStyle.ToString()), sHins)
+        ime.Getstyle(Form1.hKL, dwStyle, sHins)
 
         ' The same short name is widened again at export, so the grid and the text file show the
         ' same label.
@@ -68,7 +67,7 @@ Public Class AllRegWord
         Dim checkColumn As New DataGridViewCheckBoxColumn()
         ' The tick column has no name and is read by index 0 everywhere, so it must stay the first
         ' column added.
-        Me.LboxGrid1.Columns.Add(CType(checkColumn, System.Windows.Forms.DataGridViewColumn))
+        Me.LboxGrid1.Columns.Add(checkColumn)
 
         Me.LboxGrid1.Columns.Add("yomi", "読み")
         Me.LboxGrid1.Columns.Add("goku", "語句")
@@ -237,7 +236,7 @@ Public Class AllRegWord
 
                 For Each str In line
                     ' タブ区切りで配列に格納
-                    smdp = Split(str.ToString, vbTab)
+                    smdp = Split(str, vbTab)
                     ' Only the first three fields are read; any after them are left out.
                     ReDim Preserve smdp(2)
                     For Each Data As String In smdp
@@ -335,7 +334,7 @@ Public Class AllRegWord
 
             '「語句」欄に改行かタブが含まれれば出力しない
 
-            If w1 = CDbl("0") And w2 = CDbl("0") And Not yomi = "" Then
+            If w1 = 0 And w2 = 0 And Not yomi = "" Then
                 ' Each line is reading, word and part-of-speech name, separated by tabs and ending
                 ' in CRLF. This is the layout the import splits, so an exported file can be
                 ' imported again. Rows with an empty reading are left out.
