@@ -103,7 +103,7 @@ Public Class AllRegWord
 
         ' The callback runs during this call, so the grid is filled and DataCnt is counted before
         ' the call returns. The local delegate stays alive for that long.
-        Dim returnValue As UInt32 = ImmEnumRegisterWord(Form1.hKL, callbackEntry, Nothing, 0, Nothing, 0)
+        ImmEnumRegisterWord(Form1.hKL, callbackEntry, Nothing, 0, Nothing, 0)
     End Sub
 
     Private Sub LboxGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LboxGrid1.KeyDown
@@ -221,8 +221,8 @@ Public Class AllRegWord
             Dim record As Integer 'レコード数用
             record = 0
 
-            Dim i As String = 0
-            Dim x As String = 0
+            Dim i As Integer = 0
+            Dim x As Integer = 0
 
             Dim smdp(2) As String
 
